@@ -20,12 +20,13 @@ Friend Module Driver
         {"1920043", "ﾄｳｷｮｳﾄ", "ﾊﾁｵｳｼﾞｼ", "ｱｶﾂｷﾁｮｳ", "東京都", "八王子市", "暁町"}}
 
     Private m_imported As String
+    Private ReadOnly m_shippedSetting As String = Path.Combine(Path.GetDirectoryName(GetType(Driver).Assembly.Location), "setting.config")
 
     ''' <summary>setting.config だけを置いた新しいデータフォルダを、プログラムのデータフォルダにする</summary>
     Friend Function NewDataFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "SmartPostalTest", Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(folder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "setting.config"), folder & "setting.config")
+        File.Copy(m_shippedSetting, folder & "setting.config")
         Define.g_rootDirDataDirPath = folder
         Return folder
     End Function
@@ -76,7 +77,7 @@ Friend Module Driver
             m_imported = folder
         End If
         Define.g_rootDirDataDirPath = m_imported
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "setting.config"), m_imported & "setting.config", True)
+        File.Copy(m_shippedSetting, m_imported & "setting.config", True)
         Return m_imported
     End Function
 
@@ -98,31 +99,73 @@ Friend Module Driver
     End Function
 
     ''' <summary>
-    ''' action を実行し、その間に開いたフォームを一度ずつ onForm に渡す。
-    ''' メッセージボックスは閉じて、その本文を返す。
+    ''' プログラムを利用者と同じように起動し、メイン画面を job に渡す。job の後も開いていれば閉じる
+    ''' </summary>
+    Friend Function RunProgram(ByVal job As Action(Of AddressSearch)) As List(Of String)
+        Return Drive(Sub() AppDomain.CurrentDomain.ExecuteAssembly(GetType(AddressSearch).Assembly.Location),
+                     Sub(f)
+                         Dim main As AddressSearch = TryCast(f, AddressSearch)
+                         If main Is Nothing Then Return
+                         job(main)
+                         If Not main.IsDisposed Then main.Close()
+                     End Sub)
+    End Function
+
+    Private ReadOnly m_seen As New HashSet(Of Form)
+    Private m_messages As List(Of String)
+    Private m_onForm As Action(Of Form)
+    Private m_failure As Exception
+
+    ''' <summary>
+    ''' action を実行し、その間に開いたフォームを一度ずつ onForm に渡す (入れ子では内側が受ける)。
+    ''' メッセージボックスは閉じて、その本文を返す。onForm の例外は、そのフォームを閉じてから投げ直す
     ''' </summary>
     Friend Function Drive(ByVal action As Action, Optional ByVal onForm As Action(Of Form) = Nothing) As List(Of String)
+        Dim outerMessages As List(Of String) = m_messages
+        Dim outerOnForm As Action(Of Form) = m_onForm
         Dim messages As New List(Of String)
-        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        m_messages = messages
+        m_onForm = onForm
+        m_seen.UnionWith(Application.OpenForms.Cast(Of Form)())
         Using timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If Not f.Visible OrElse Not seen.Add(f) Then Continue For
-                        If f.GetType().Name = "MessageBoxForm" Then
-                            messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                            f.Close()
-                        ElseIf onForm IsNot Nothing Then
-                            Dim target As Form = f
-                            f.BeginInvoke(New MethodInvoker(Sub() onForm(target)))
-                        End If
-                    Next
-                End Sub
+            AddHandler timer.Tick, AddressOf HandleNewForms
             timer.Start()
-            action()
+            Try
+                action()
+            Finally
+                m_messages = outerMessages
+                m_onForm = outerOnForm
+            End Try
         End Using
+        If m_failure IsNot Nothing AndAlso outerMessages Is Nothing Then
+            Dim failure As Exception = m_failure
+            m_failure = Nothing
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        End If
         Return messages
     End Function
+
+    Private Sub HandleNewForms(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not m_seen.Add(f) Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                m_messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.Close()
+            ElseIf m_onForm IsNot Nothing Then
+                Dim handler As Action(Of Form) = m_onForm
+                Dim target As Form = f
+                f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        Try
+                            handler(target)
+                        Catch ex As Exception
+                            If m_failure Is Nothing Then m_failure = ex
+                            target.Close()
+                        End Try
+                    End Sub))
+            End If
+        Next
+    End Sub
 
     ''' <summary>Shift-JIS のファイルを行に分ける (空行は除く)</summary>
     Friend Function ReadLines(ByVal filePath As String) As String()
