@@ -65,6 +65,7 @@ Friend Module Driver
             If dialog IsNot Nothing Then
                 dialog.txtReferencePath.Text = m_path
                 dialog.btnImport.PerformClick()
+                dialog.Close()
             End If
         End Sub
     End Class
