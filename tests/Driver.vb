@@ -6,7 +6,7 @@ Imports System.Text
 ''' テスト用の補助: データフォルダ、KEN_ALL 形式のサンプル、フォームの操作
 ''' </summary>
 Friend Module Driver
-    Friend ReadOnly ShiftJis As Encoding = Encoding.GetEncoding("shift-jis")
+    Private ReadOnly m_shiftJis As Encoding = Encoding.GetEncoding("shift-jis")
 
     ' 郵便番号, 都道府県名ｶﾅ, 市区町村名ｶﾅ, 町域名ｶﾅ, 都道府県名, 市区町村名, 町域名
     Private ReadOnly m_rows As String(,) = {
@@ -39,7 +39,7 @@ Friend Module Driver
                                     m_rows(i, 0).Substring(0, 3), m_rows(i, 0), m_rows(i, 1), m_rows(i, 2), m_rows(i, 3), m_rows(i, 4), m_rows(i, 5), m_rows(i, 6)))
         Next
         Dim csvPath As String = folder & "KEN_ALL.CSV"
-        File.WriteAllText(csvPath, String.Join(vbCrLf, lines) & vbCrLf, ShiftJis)
+        File.WriteAllText(csvPath, String.Join(vbCrLf, lines) & vbCrLf, m_shiftJis)
         Return csvPath
     End Function
 
@@ -91,11 +91,10 @@ Friend Module Driver
         appSetting.Close()
     End Sub
 
-    ''' <summary>メイン画面を表示する (ロード時のメッセージは messages へ)</summary>
-    Friend Function OpenMain(Optional ByVal messages As List(Of String) = Nothing) As AddressSearch
+    ''' <summary>メイン画面を表示する (ロード時のメッセージは閉じる)</summary>
+    Friend Function OpenMain() As AddressSearch
         Dim main As New AddressSearch
-        Dim shown As List(Of String) = Drive(Sub() main.Show())
-        If messages IsNot Nothing Then messages.AddRange(shown)
+        Drive(Sub() main.Show())
         Return main
     End Function
 
@@ -170,6 +169,6 @@ Friend Module Driver
 
     ''' <summary>Shift-JIS のファイルを行に分ける (空行は除く)</summary>
     Friend Function ReadLines(ByVal filePath As String) As String()
-        Return File.ReadAllLines(filePath, ShiftJis).Where(Function(l) l <> String.Empty).ToArray()
+        Return File.ReadAllLines(filePath, m_shiftJis).Where(Function(l) l <> String.Empty).ToArray()
     End Function
 End Module
