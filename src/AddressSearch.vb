@@ -844,7 +844,7 @@ Public Class AddressSearch
 
             '検索条件取得
             'カタカナは半角に限定
-            Dim searchAddress As String = Strings.StrConv(Me.txtAddressKana.Text.Trim, VbStrConv.Narrow, 0).Replace("　", String.Empty)
+            Dim searchAddress As String = Strings.StrConv(Me.txtAddressKana.Text.Trim, VbStrConv.Narrow, 0).Replace(" ", String.Empty)
 
             '対象の一覧をクリア
             Me.lstAddressKanaList.BeginUpdate()

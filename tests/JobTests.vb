@@ -77,13 +77,13 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' 住所(仮名)検索: 読みをつないだものに (半角にした) 入力を含む行
+    ' 住所(仮名)検索: 読みをつないだものに (半角にし、空白を除いた) 入力を含む行
     <Fact>
     Public Sub AddressKanaSearchListsReadingsContainingTheInput()
         ImportedFolder()
         Using main As AddressSearch = OpenMain()
             main.tabSearch.SelectedTab = main.tpgAddressKanaSearch
-            main.txtAddressKana.Text = "サッポロシチュウオウクアサヒ"
+            main.txtAddressKana.Text = "サッポロシ　チュウオウク アサヒ"
             main.btnAddressKanaSearch.PerformClick()
             Assert.Equal({"0640941  北海道 札幌市中央区 旭ケ丘"}, main.lstAddressKanaList.Items.Cast(Of String)())
             Assert.Equal("1 件", main.lblResultCount.Text)
