@@ -243,7 +243,7 @@ Public Class AddressSearch
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmsCopy_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsCopy.Opening
-        ' m_searchData is set only when an entry is shown and is cleared only on a tab change.
+        ' m_searchData is set only while an entry is shown.
         Me.cmsCopy.Enabled = (Not Me.m_searchData Is Nothing)
     End Sub
 
@@ -729,6 +729,7 @@ Public Class AddressSearch
             Me.lstZipcodeList.BeginUpdate()
             Me.lstZipcodeList.Items.Clear()
             Me.txtSelectAddress.Clear()
+            Me.m_searchData = Nothing
             Me.m_resultZipcode.Clear()
 
             Dim value As String
@@ -794,6 +795,7 @@ Public Class AddressSearch
             Me.lstAddressList.BeginUpdate()
             Me.lstAddressList.Items.Clear()
             Me.txtSelectAddress.Clear()
+            Me.m_searchData = Nothing
             Me.m_resultAddress.Clear()
 
             For Each value In Me.m_addressData3
@@ -850,6 +852,7 @@ Public Class AddressSearch
             Me.lstAddressKanaList.BeginUpdate()
             Me.lstAddressKanaList.Items.Clear()
             Me.txtSelectAddress.Clear()
+            Me.m_searchData = Nothing
             Me.m_resultAddressKana.Clear()
 
             For Each value In Me.m_addressData3

@@ -114,7 +114,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' コピー: 表示中の郵便番号・住所・読みを設定どおりの形でクリップボードへ。表示が無ければメニューは使えない
+    ' コピー: 表示中の郵便番号・住所・読みを設定どおりの形でクリップボードへ。再検索やタブ切替で表示が無ければメニューは使えない
     <Fact>
     Public Sub CopyPutsTheShownEntryOnTheClipboard()
         ImportedFolder()
@@ -131,6 +131,12 @@ Public Class JobTests
                 copies.Add(Clipboard.GetText())
             Next
             Assert.Equal({"〒064-0941", "北海道札幌市中央区旭ケ丘", "ﾎｯｶｲﾄﾞｳｻｯﾎﾟﾛｼﾁｭｳｵｳｸｱｻﾋｶﾞｵｶ"}, copies)
+
+            main.txtZipcode.Text = "9999999"
+            main.btnZipcodeSearch.PerformClick()
+            main.cmsCopy.Show(main.txtSelectAddress, Drawing.Point.Empty)
+            Assert.False(main.cmsCopy.Enabled)
+            main.cmsCopy.Close()
 
             main.tabSearch.SelectedTab = main.tpgAddressSearch
             main.cmsCopy.Show(main.txtSelectAddress, Drawing.Point.Empty)
