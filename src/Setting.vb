@@ -84,8 +84,9 @@ Public Class Setting
 
     ''' <summary>
     ''' Loads the saved values into the controls. MaxCount is assigned while Maximum is still the
-    ''' designer's 99999 and only afterwards replaced by Define.g_addressCount, so a stored value
-    ''' outside 1..99999 throws, and a lower new Maximum pulls Value down to it.
+    ''' designer's 99999 and only afterwards replaced by Define.g_addressCount, once data has been
+    ''' read, so a stored value outside 1..99999 throws, and a lower new Maximum pulls Value down
+    ''' to it.
     ''' </summary>
     Private Sub ReadSettingFile()
         Dim appSet As ApplicationSetting = Nothing
@@ -112,7 +113,9 @@ Public Class Setting
             nudMaxCount.Value = CInt(appSet.GetValue("appSettings", "MaxCount"))
 
             'システムの上限値を設定します。
-            nudMaxCount.Maximum = Define.g_addressCount
+            If 0 < Define.g_addressCount Then
+                nudMaxCount.Maximum = Define.g_addressCount
+            End If
         Catch ex As Exception
             Throw
         Finally

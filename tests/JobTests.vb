@@ -161,7 +161,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' 設定: 保存した値を表示し、適用で setting.config に書いてメイン画面がすぐ従う。キャンセルでは何も変えない
+    ' 設定: 保存した値を表示し、適用で setting.config に書いてメイン画面がすぐ従う。キャンセルでは何も変えない。データが無くても件数は失わない
     <Fact>
     Public Sub SettingAppliesAndSavesOrCancels()
         Dim settingPath As String = ImportedFolder() & "setting.config"
@@ -197,6 +197,14 @@ Public Class JobTests
             Assert.Equal(saved, File.ReadAllBytes(settingPath))
             Assert.Equal(applied, main.txtSelectAddress.Text)
         End Using
+
+        ' データを読む前の最初の起動で適用しても、最大表示件数は保存した値のまま
+        NewDataFolder()
+        Define.g_addressCount = 0
+        RunProgram(Sub(main) Drive(Sub() main.tsmiSetting.PerformClick(), Sub(f) DirectCast(f, Setting).btnOK.PerformClick()))
+        Dim firstStart As New ApplicationSetting(Define.g_rootDirDataDirPath & "setting.config")
+        firstStart.Open()
+        Assert.Equal("1000", firstStart.GetValue("appSettings", "MaxCount"))
     End Sub
 
     ' 終了: ファイル → 終了でプログラムが閉じる
