@@ -159,6 +159,8 @@ Public Class DataImport
         Try
             ' 処理中のカーソル変更
             Me.Cursor = Cursors.WaitCursor
+            ' DoEvents 中に再度インポートされないよう、終わるまで画面を無効にする
+            Me.Enabled = False
 
             Using reader As New StreamReader(filePath, System.Text.Encoding.GetEncoding("shift-jis"))
                 ' The whole file is loaded at once. Splitting on LF leaves a CR on each row, which
@@ -293,6 +295,7 @@ Public Class DataImport
             zipfile3 = Nothing
             System.GC.Collect()
             Me.Cursor = Cursors.Default
+            Me.Enabled = True
         End Try
     End Sub
 End Class
