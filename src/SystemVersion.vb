@@ -30,6 +30,11 @@ Public Class SystemVersion
         ByVal cbFileInfo As Integer, _
         ByVal uFlags As Integer) As IntPtr
 
+    'DestroyIcon関数
+    '-USER32.DLL内の関数
+    'SHGetFileInfoで取得したアイコンのハンドルを破棄する
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     ''' <summary>
     ''' バージョン情報　ロード
     ''' </summary>
@@ -53,6 +58,9 @@ Public Class SystemVersion
                 icon = System.Drawing.SystemIcons.Application
             End If
             Me.picLogo.Image = icon.ToBitmap
+            If Not (hImg.Equals(IntPtr.Zero)) Then
+                DestroyIcon(shfi.hIcon)
+            End If
 
             Me.Text = String.Format("{0}　バージョン情報", My.Application.Info.Title)
             Me.lblProductName.Text = My.Application.Info.Title
