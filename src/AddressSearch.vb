@@ -30,7 +30,7 @@ Public Class AddressSearch
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ZipSearchForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AddressSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The order is required. Settings must be read before any search uses m_maxCount, and
             ' each list needs the one before it to have a selection. Any exception skips all later
@@ -380,7 +380,7 @@ Public Class AddressSearch
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tsmiAddressDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAddressDownload.Click
+    Private Sub tsmiAddressDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAddressDownload.Click
         Try
             System.Diagnostics.Process.Start("http://www.post.japanpost.jp/zipcode/dl/oogaki.html")
 
