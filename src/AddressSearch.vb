@@ -604,10 +604,8 @@ Public Class AddressSearch
 
             '先頭文字と直前の先頭文字が異なっていた場合、表示
             '先頭が同一の場合、先頭一覧は全角空白とする（ただし、選択時は戻り値がなし）
-            Dim splitStr As String
             For Each value In Me.m_viewAddressList2
-                splitStr = value
-                splitValue = splitStr.Split(",")
+                splitValue = value.Split(",")
                 after = Strings.StrConv(splitValue(0).Substring(0, 1), VbStrConv.Wide, 0)
                 If Not before = after Then
                     before = after
@@ -649,7 +647,6 @@ Public Class AddressSearch
         Dim before As String = String.Empty
         Dim after As String = "　"
         Dim selectValue() As String
-        Dim splitStr As String
         Try
             '対象の一覧をクリア
             Me.lstAddress3.BeginUpdate()
@@ -678,11 +675,10 @@ Public Class AddressSearch
             '先頭文字と直前の先頭文字が異なっていた場合、表示
             '先頭が同一の場合、先頭一覧は全角空白とする（ただし、選択時は戻り値がなし）
             For Each value In Me.m_viewAddressList3
-                splitStr = value
-                splitValue = splitStr.Split(",")
+                splitValue = value.Split(",")
                 ' When field 0 is empty, the prefix keeps its value from the previous entry, and a
                 ' first entry keeps the initial full-width space.
-                If Not splitValue(0).ToString.Equals(String.Empty) Then
+                If Not splitValue(0).Equals(String.Empty) Then
                     after = Strings.StrConv(splitValue(0).Substring(0, 1), VbStrConv.Wide, 0)
                     If Not before = after Then
                         before = after
