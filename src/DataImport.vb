@@ -190,15 +190,15 @@ Public Class DataImport
                         ' nine fields throws IndexOutOfRangeException and aborts the import.
                         _temporaryArr = row.Replace("""", String.Empty).Trim.Split(",")
 
-                        _onlyOneAdd = _temporaryArr(2)
+                        _onlyOneAdd = _temporaryArr(ZipAddressColumn.郵便番号)
                         ' 郵便番号から取得
-                        _prefecture = _temporaryArr(6)
-                        _city = _temporaryArr(7)
-                        _town = _temporaryArr(8)
+                        _prefecture = _temporaryArr(ZipAddressColumn.都道府県名)
+                        _city = _temporaryArr(ZipAddressColumn.市区町村名)
+                        _town = _temporaryArr(ZipAddressColumn.町域名)
 
-                        _prefectureKana = _temporaryArr(3)
-                        _cityKana = _temporaryArr(4)
-                        _townKana = _temporaryArr(5)
+                        _prefectureKana = _temporaryArr(ZipAddressColumn.都道府県名ｶﾅ)
+                        _cityKana = _temporaryArr(ZipAddressColumn.市区町村名ｶﾅ)
+                        _townKana = _temporaryArr(ZipAddressColumn.町域名ｶﾅ)
 
                         ' This runs before the city check, so _line1 - 1 is the last city line of
                         ' the previous prefecture and _line1 is the first city line of the new
