@@ -137,7 +137,7 @@ Public Class DataImport
         Dim _prevCity As String = String.Empty
         Dim _prevTownKana As String = String.Empty
         Dim _prevTown As String = String.Empty
-        Dim _newVal As String = String.Empty
+        Dim _prevPrefecture As String = String.Empty
         Dim _prefecture As String = String.Empty
         Dim _city As String = String.Empty
         Dim _town As String = String.Empty
@@ -146,7 +146,7 @@ Public Class DataImport
         Dim _count3 As Integer = 0
         Dim _line1 As Integer = 1
         Dim _line2 As Integer = 1
-        Dim flag As Boolean = True
+        Dim _isTownComplete As Boolean = True
         Dim _prefectureKana As String = String.Empty
         Dim _cityKana As String = String.Empty
         Dim _townKana As String = String.Empty
@@ -154,7 +154,7 @@ Public Class DataImport
         Dim outbr As Integer
 
         Dim fileName As String = String.Empty
-        Dim _temporaryArr As String()
+        Dim _columns As String()
         Dim addresses As New ArrayList
         Try
             ' 処理中のカーソル変更
@@ -177,7 +177,7 @@ Public Class DataImport
                 dlg.Activate()
                 dlg.Show()
 
-                Dim _onlyOneAdd As String
+                Dim _zipcode As String
                 For Each row As String In addresses
                     ' Lets the progress dialog repaint, because the loop runs on the UI thread.
                     DoEvents()
@@ -188,29 +188,29 @@ Public Class DataImport
                     Else
                         ' Quotes are removed before splitting on commas. A row with fewer than
                         ' nine fields throws IndexOutOfRangeException and aborts the import.
-                        _temporaryArr = row.Replace("""", String.Empty).Trim.Split(",")
+                        _columns = row.Replace("""", String.Empty).Trim.Split(",")
 
-                        _onlyOneAdd = _temporaryArr(ZipAddressColumn.郵便番号)
+                        _zipcode = _columns(ZipAddressColumn.郵便番号)
                         ' 郵便番号から取得
-                        _prefecture = _temporaryArr(ZipAddressColumn.都道府県名)
-                        _city = _temporaryArr(ZipAddressColumn.市区町村名)
-                        _town = _temporaryArr(ZipAddressColumn.町域名)
+                        _prefecture = _columns(ZipAddressColumn.都道府県名)
+                        _city = _columns(ZipAddressColumn.市区町村名)
+                        _town = _columns(ZipAddressColumn.町域名)
 
-                        _prefectureKana = _temporaryArr(ZipAddressColumn.都道府県名ｶﾅ)
-                        _cityKana = _temporaryArr(ZipAddressColumn.市区町村名ｶﾅ)
-                        _townKana = _temporaryArr(ZipAddressColumn.町域名ｶﾅ)
+                        _prefectureKana = _columns(ZipAddressColumn.都道府県名ｶﾅ)
+                        _cityKana = _columns(ZipAddressColumn.市区町村名ｶﾅ)
+                        _townKana = _columns(ZipAddressColumn.町域名ｶﾅ)
 
                         ' This runs before the city check, so _line1 - 1 is the last city line of
                         ' the previous prefecture and _line1 is the first city line of the new
                         ' one.
-                        If _newVal <> _prefecture Then
+                        If _prevPrefecture <> _prefecture Then
 
                             If zipfile1.Count > 0 Then
                                 zipfile1(zipfile1.Count - 1) = [String].Format("{0},{1}", zipfile1(zipfile1.Count - 1), _line1 - 1)
                             End If
                             zipfile1.Add([String].Format("{0},{1},{2}", _prefectureKana, _prefecture, _line1))
 
-                            _newVal = _prefecture
+                            _prevPrefecture = _prefecture
                         End If
                         If _prevCity <> _city Then
                             If zipfile2.Count > 0 Then
@@ -225,7 +225,7 @@ Public Class DataImport
                         ' town name is kept.
                         If _townKana.Equals("ｲｶﾆｹｲｻｲｶﾞﾅｲﾊﾞｱｲ") Then
                             _townKana = String.Empty
-                        ElseIf flag Then
+                        ElseIf _isTownComplete Then
                             ' Each count is the length with one bracket kind removed. For example,
                             ' "ﾅｶ(1" gives 3 and 4, so the row is held. The next row "ﾁｮｳﾒ)" adds
                             ' 5 and 4, making 8 and 8, so the joined "ﾅｶ(1ﾁｮｳﾒ)" is written. Only
@@ -238,11 +238,11 @@ Public Class DataImport
                             _town = _prevTown & _town
                             _townKana = _prevTownKana & _townKana
                         End If
-                        flag = outbr = inbr
-                        If flag Then
+                        _isTownComplete = outbr = inbr
+                        If _isTownComplete Then
                             ' For a joined town, the postal code, prefecture and city come from
                             ' its last row.
-                            zipfile3.Add([String].Format("{0},{1},{2},{3},{4},{5},{6}", _townKana, _onlyOneAdd, _prefecture, _city, _town, _prefectureKana, _cityKana))
+                            zipfile3.Add([String].Format("{0},{1},{2},{3},{4},{5},{6}", _townKana, _zipcode, _prefecture, _city, _town, _prefectureKana, _cityKana))
                             _line2 += 1
                         Else
                             _prevTown = _town
@@ -268,15 +268,15 @@ Public Class DataImport
                 End Using
 
                 fileName = String.Format("{0}zip2.csv", g_rootDirDataDirPath)
-                Using writer4 As New StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("shift-jis"))
-                    writer4.WriteLine(Join(DirectCast(zipfile2.ToArray(GetType(String)), String()), vbCrLf))
-                    writer4.Close()
+                Using writer2 As New StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("shift-jis"))
+                    writer2.WriteLine(Join(DirectCast(zipfile2.ToArray(GetType(String)), String()), vbCrLf))
+                    writer2.Close()
                 End Using
 
                 fileName = String.Format("{0}zip3.csv", g_rootDirDataDirPath)
-                Using writer5 As New StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("shift-jis"))
-                    writer5.WriteLine(Join(DirectCast(zipfile3.ToArray(GetType(String)), String()), vbCrLf))
-                    writer5.Close()
+                Using writer3 As New StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("shift-jis"))
+                    writer3.WriteLine(Join(DirectCast(zipfile3.ToArray(GetType(String)), String()), vbCrLf))
+                    writer3.Close()
                 End Using
 
                 dlg.Activate()
@@ -289,7 +289,7 @@ Public Class DataImport
             Throw
         Finally
             ' カーソルを元に戻す
-            _temporaryArr = Nothing
+            _columns = Nothing
             zipfile1 = Nothing
             zipfile2 = Nothing
             zipfile3 = Nothing
