@@ -88,7 +88,7 @@ Public Class DataImport
     ''' Returns the first line of version.txt, or an empty string when the file is absent. An empty
     ''' file gives Nothing.
     ''' </summary>
-    Private Function SetLastUpdatedDate() As String
+    Private Function GetLastUpdatedDate() As String
 
         Dim _lastUpdatedDate As String = String.Empty
         Dim _fileName As String = String.Empty
