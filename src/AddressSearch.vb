@@ -464,7 +464,7 @@ Public Class AddressSearch
             Using objStream As New StreamReader(addressFilePath, Encoding.GetEncoding("Shift-jis"))
                 ' Lines are split on LF only, so a CR is left at each line end and is stripped
                 ' later. A final line feed yields an empty element, which every reader skips.
-                Me.m_addressData1.AddRange(objStream.ReadToEnd().Split(New [Char]() {ControlChars.Lf}))
+                Me.m_addressData1.AddRange(objStream.ReadToEnd().Split(New Char() {ControlChars.Lf}))
                 objStream.Close()
             End Using
 
@@ -473,7 +473,7 @@ Public Class AddressSearch
             '-----------------------------------------------------------------
             addressFilePath = String.Format("{0}zip2.csv", Define.g_rootDirDataDirPath)
             Using objStream As New StreamReader(addressFilePath, Encoding.GetEncoding("Shift-jis"))
-                Me.m_addressData2.AddRange(objStream.ReadToEnd().Split(New [Char]() {ControlChars.Lf}))
+                Me.m_addressData2.AddRange(objStream.ReadToEnd().Split(New Char() {ControlChars.Lf}))
                 objStream.Close()
             End Using
 
@@ -484,7 +484,7 @@ Public Class AddressSearch
             ' The total stored after this read includes empty elements, such as the one after a
             ' final line feed.
             Using objStream As New StreamReader(addressFilePath, Encoding.GetEncoding("Shift-jis"))
-                Me.m_addressData3.AddRange(objStream.ReadToEnd().Split(New [Char]() {ControlChars.Lf}))
+                Me.m_addressData3.AddRange(objStream.ReadToEnd().Split(New Char() {ControlChars.Lf}))
                 objStream.Close()
             End Using
 

@@ -206,17 +206,17 @@ Public Class DataImport
                         If _prevPrefecture <> _prefecture Then
 
                             If zipfile1.Count > 0 Then
-                                zipfile1(zipfile1.Count - 1) = [String].Format("{0},{1}", zipfile1(zipfile1.Count - 1), _line1 - 1)
+                                zipfile1(zipfile1.Count - 1) = String.Format("{0},{1}", zipfile1(zipfile1.Count - 1), _line1 - 1)
                             End If
-                            zipfile1.Add([String].Format("{0},{1},{2}", _prefectureKana, _prefecture, _line1))
+                            zipfile1.Add(String.Format("{0},{1},{2}", _prefectureKana, _prefecture, _line1))
 
                             _prevPrefecture = _prefecture
                         End If
                         If _prevCity <> _city Then
                             If zipfile2.Count > 0 Then
-                                zipfile2(zipfile2.Count - 1) = [String].Format("{0},{1}", zipfile2(zipfile2.Count - 1), _line2 - 1)
+                                zipfile2(zipfile2.Count - 1) = String.Format("{0},{1}", zipfile2(zipfile2.Count - 1), _line2 - 1)
                             End If
-                            zipfile2.Add([String].Format("{0},{1},{2}", _cityKana, _city, _line2))
+                            zipfile2.Add(String.Format("{0},{1},{2}", _cityKana, _city, _line2))
                             _prevCity = _city
                             _line1 += 1
                         End If
@@ -242,7 +242,7 @@ Public Class DataImport
                         If _isTownComplete Then
                             ' For a joined town, the postal code, prefecture and city come from
                             ' its last row.
-                            zipfile3.Add([String].Format("{0},{1},{2},{3},{4},{5},{6}", _townKana, _zipcode, _prefecture, _city, _town, _prefectureKana, _cityKana))
+                            zipfile3.Add(String.Format("{0},{1},{2},{3},{4},{5},{6}", _townKana, _zipcode, _prefecture, _city, _town, _prefectureKana, _cityKana))
                             _line2 += 1
                         Else
                             _prevTown = _town
@@ -253,10 +253,10 @@ Public Class DataImport
 
                 ' Closes the ranges still open after the last row.
                 If zipfile1.Count > 0 Then
-                    zipfile1(zipfile1.Count - 1) = [String].Format("{0},{1}", zipfile1(zipfile1.Count - 1), _line1 - 1)
+                    zipfile1(zipfile1.Count - 1) = String.Format("{0},{1}", zipfile1(zipfile1.Count - 1), _line1 - 1)
                 End If
                 If zipfile2.Count > 0 Then
-                    zipfile2(zipfile2.Count - 1) = [String].Format("{0},{1}", zipfile2(zipfile2.Count - 1), _line2 - 1)
+                    zipfile2(zipfile2.Count - 1) = String.Format("{0},{1}", zipfile2(zipfile2.Count - 1), _line2 - 1)
                 End If
 
                 ' Files are overwritten in Shift-JIS with CRLF endings. The data directory must
