@@ -19,7 +19,7 @@ Public Class Setting
         End Get
     End Property
 
-    ' 郵便番号追加
+    ' 郵便番号ハイフン追加
     Public ReadOnly Property IsZipHyphen() As Boolean
         Get
             Return chkZipHyphen.Checked
